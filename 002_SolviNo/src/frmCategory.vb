@@ -10,12 +10,12 @@ Public Class frmCategory
     End Sub
 
     Dim conn As ADODB.Connection
-    Dim strExeLocation As String
-    Dim sConnString As String
+    Dim strExeLocation As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
+    Dim sConnString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strExeLocation & "\TaskDetails.mdb"
     ''' <summary>
     ''' A MouseDown inside this rectangle closes the form instead of starting a drag.
     ''' </summary>
-    Dim rctCloseImage As System.Drawing.Rectangle
+    Dim rctCloseImage As System.Drawing.Rectangle = New System.Drawing.Rectangle(309, 10, 10, 10)
 
     'Handles the Load event of the frmCategory control.
     Private Sub frmCategory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

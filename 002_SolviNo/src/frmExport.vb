@@ -6,8 +6,8 @@ Imports System.Data.OleDb
 ''' </summary>
 Public Class frmExport
     Dim conn As ADODB.Connection
-    Dim strExeLocation As String
-    Dim sConnString As String
+    Dim strExeLocation As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
+    Dim sConnString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strExeLocation & "\TaskDetails.mdb"
 
     Private Sub picExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picExport.Click
 
@@ -81,7 +81,7 @@ Public Class frmExport
             End If
         End Try
     End Sub
-    Private rctCloseImage As Rectangle
+    Private rctCloseImage As Rectangle = New Rectangle(309, 10, 10, 10)
     Private _MouseDown As Boolean
     Private _MouseX, _MouseY As Integer
     Private Sub frmExport_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown

@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class frmHelp
 
-    Private rctCloseImage As Rectangle
+    Private rctCloseImage As Rectangle = New Rectangle(730, 10, 10, 10)
     Private _MouseDown As Boolean
     Private _MouseX, _MouseY As Integer
 

@@ -3,13 +3,13 @@ Imports ADODB
 Imports System.Drawing
 
 Public Class frmReminder
-    Dim conn As Connection
+    Dim conn As New Connection
     Dim TaskId, ReminderId As Double
     Dim ReminderType As String
     Dim ReminderDateTime As DateTime
-    Dim strExeLocation As String
-    Dim sConnString As String
-    Dim rctCloseImage As Rectangle
+    Dim strExeLocation As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
+    Dim sConnString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strExeLocation & "\TaskDetails.mdb"
+    Dim rctCloseImage As Rectangle = New Rectangle(401, 10, 10, 10)
 
 #Region "   Local Variables for moving the dialog"
 
@@ -20,7 +20,7 @@ Public Class frmReminder
 
 #Region "   Refresh Task List on Close"
 
-    Private Sub frmReminder_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmReminder_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim rs As New Recordset
         Try
             rs.Open("SELECT [Taskmaster].[DueDate],[Taskmaster].[Subject], [CategoryMaster].[Category], [StatusMaster].[Status], [Taskmaster].[Reminder], [TaskMaster].[TaskId] FROM StatusMaster INNER JOIN (CategoryMaster INNER JOIN Taskmaster ON [CategoryMaster].[CategoryId]=[Taskmaster].[CategoryId]) ON [StatusMaster].[StatusID]=[Taskmaster].[StatusId] order by [Taskmaster].[DueDate],[TaskMaster].[TaskId]", conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)

@@ -4,7 +4,7 @@ namespace prjPRISATROPushMessage
 {
     [global::System.Runtime.CompilerServices.CompilerGeneratedAttribute()]
     [global::System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "9.0.0.0")]
-    internal sealed partial class PushMessageConfig : global::System.Configuration.ApplicationSettingsBase
+    public sealed partial class PushMessageConfig : global::System.Configuration.ApplicationSettingsBase
     {
 
         private static PushMessageConfig defaultInstance = ((PushMessageConfig)(global::System.Configuration.ApplicationSettingsBase.Synchronized(new PushMessageConfig())));

@@ -173,7 +173,7 @@ namespace prjWidgetManager
         {
             try
             {
-                string pStrPushMessageURI = WidgetManagerConfig.Default.PushMessageURI;
+                string pStrPushMessageURI = PushMessageConfig.Default.PushMessageURI;
                 bool blnIsCheckURL = CheckURL(pStrPushMessageURI);
 
                 if (blnIsCheckURL == true)
