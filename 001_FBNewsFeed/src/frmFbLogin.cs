@@ -29,7 +29,7 @@ namespace FBNewsFeed
             try
             {
                 cs.LoadINI();
-                string uri = "https://www.facebook.com/dialog/oauth?client_id=" + cs.Records["APIKey"].ToString() + "&redirect_uri=https://www.facebook.com/connect/login_success.html&scope=offline_access,email,read_stream&response_type=token&display=popup";
+                string uri = Properties.Settings.Default.FacebookURI + "/dialog/oauth?client_id=" + cs.Records["APIKey"].ToString() + "&redirect_uri=" + Properties.Settings.Default.FacebookURI + "/connect/login_success.html&scope=offline_access,email,read_stream&response_type=token&display=popup";
                 // This request blocks the UI thread during Load; CheckURL already shows the error
                 // before the form closes.
                 if(CheckURL(uri))
@@ -58,7 +58,7 @@ namespace FBNewsFeed
                 wbFbLogin.Visible = true;
                 this.UseWaitCursor = false;
                 picLoading.Visible = false;
-               if(wbFbLogin.Url.ToString().StartsWith("https://www.facebook.com/connect/login_success.html#access_token"))
+               if(wbFbLogin.Url.ToString().StartsWith(Properties.Settings.Default.FacebookURI + "/connect/login_success.html#access_token"))
                {
                    string strURL = wbFbLogin.Url.ToString();
                    // The part after '#' is the whole fragment, not just the token:
@@ -76,7 +76,7 @@ namespace FBNewsFeed
                    this.Hide();
             
                }
-               else if(wbFbLogin.Url.ToString().StartsWith("https://www.facebook.com/connect/login_success.html?error_reason"))
+               else if(wbFbLogin.Url.ToString().StartsWith(Properties.Settings.Default.FacebookURI + "/connect/login_success.html?error_reason"))
                {
                    wbFbLogin.DocumentText = "<html><head></head><body  style='color: #b81727;'>User denied the request</body></html>";
                    this.Close();

@@ -54,7 +54,7 @@ namespace FBNewsFeed
         /// </summary>
         private void frmNewsFeed_Load(object sender, EventArgs e)
         {
-            wbNewsFeed.Navigate("http://facebook.com");
+            wbNewsFeed.Navigate(Properties.Settings.Default.FacebookURI);
         }
 
         /// <summary>
@@ -68,7 +68,7 @@ namespace FBNewsFeed
             {
                 Load_NewFeed();
             }
-            else if (wbNewsFeed.Url.ToString() == "https://www.facebook.com/")
+            else if (wbNewsFeed.Url.ToString() == Properties.Settings.Default.FacebookURI + "/")
             {
                 Load_NewFeed();
             }
@@ -89,7 +89,7 @@ namespace FBNewsFeed
             {
                 // The token text is appended straight after '?', so it must already be the
                 // complete query part of the URL.
-                string url = "https://graph.facebook.com/me/home?" + Configuration.accToken.ToString();
+                string url = Properties.Settings.Default.GraphURI + "/me/home?" + Configuration.accToken.ToString();
                 // CheckURL shows its own error message before returning false, so closing here
                 // needs no further message.
                 if (CheckURL(url))
@@ -239,7 +239,7 @@ namespace FBNewsFeed
                             sbHtmlCode.Append("<div class='div_row'>");
                             // The sender id is HTML-encoded, not URL-encoded, before going into
                             // the picture URL.
-                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='https://graph.facebook.com/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
+                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
                             sbHtmlCode.Append("<div  class='text-div'>");
                             // With recipients, one name line per recipient ("Author > Recipient")
                             // is written before the message, which appears once. A "to" without
@@ -283,7 +283,7 @@ namespace FBNewsFeed
                             sbHtmlCode.Append("<tr>");
                             sbHtmlCode.Append("<td align='left' valign='top' style='background:url(" + strExeLocation + @"\Images\cell-bg.jpg) repeat-x #e5e5e5'>");
                             sbHtmlCode.Append("<div class='div_row'>");
-                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='https://graph.facebook.com/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
+                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
                             sbHtmlCode.Append("<div  class='text-div'>");
                             sbHtmlCode.Append("<p class='name'>" + createdBy + "</p>");
                             if (msg["story"] != null)
@@ -330,7 +330,7 @@ namespace FBNewsFeed
                             sbHtmlCode.Append("<tr>");
                             sbHtmlCode.Append("<td align='left' valign='top' style='background:url(" + strExeLocation + @"\Images\cell-bg.jpg) repeat-x #e5e5e5'>");
                             sbHtmlCode.Append("<div class='div_row'>");
-                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='https://graph.facebook.com/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
+                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
                             sbHtmlCode.Append("<div  class='text-div'>");
                             sbHtmlCode.Append("<p class='name'>" + createdBy + "</p>");
                             if (msg["story"] != null)
@@ -389,7 +389,7 @@ namespace FBNewsFeed
                             sbHtmlCode.Append("<tr>");
                             sbHtmlCode.Append("<td align='left' valign='top' style='background:url(" + strExeLocation + @"\Images\cell-bg.jpg) repeat-x #e5e5e5'>");
                             sbHtmlCode.Append("<div class='div_row'>");
-                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='https://graph.facebook.com/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
+                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
                             sbHtmlCode.Append("<div  class='text-div'>");
                             sbHtmlCode.Append("<p class='name'>" + createdBy + "</p>");
                             if (msg["story"] != null)

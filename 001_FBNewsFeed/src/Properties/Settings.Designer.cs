@@ -12,5 +12,23 @@ namespace FBNewsFeed.Properties {
                 return defaultInstance;
             }
         }
+
+        [global::System.Configuration.ApplicationScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("https://www.facebook.com")]
+        public string FacebookURI {
+            get {
+                return ((string)(this["FacebookURI"]));
+            }
+        }
+
+        [global::System.Configuration.ApplicationScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("https://graph.facebook.com")]
+        public string GraphURI {
+            get {
+                return ((string)(this["GraphURI"]));
+            }
+        }
     }
 }
