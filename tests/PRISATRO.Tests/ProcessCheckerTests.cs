@@ -1,5 +1,6 @@
 using System.Diagnostics;
 using System.IO;
+using System.Threading;
 using NUnit.Framework;
 
 namespace PRISATRO.Tests
@@ -16,6 +17,7 @@ namespace PRISATRO.Tests
             File.Copy("/bin/sleep", copy, true);
             using (Process other = Process.Start(copy, "30"))
             {
+                Thread.Sleep(300); // until it runs under its name
                 try
                 {
                     Assert.IsFalse(FBNewsFeed.ProcessChecker.IsOnlyProcess("PRISATRO Desktop Widget"));

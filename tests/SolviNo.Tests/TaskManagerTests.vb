@@ -137,6 +137,7 @@ Public Class TaskManagerTests
         Dim copy As String = Path.Combine(Path.GetTempPath(), Process.GetCurrentProcess().ProcessName)
         File.Copy("/bin/sleep", copy, True)
         Dim other As Process = Process.Start(copy, "30")
+        Thread.Sleep(300) ' until it runs under its name
         Try
             Assert.IsFalse(ProcessChecker.IsOnlyProcess("PRISATRO Desktop Widget"))
         Finally
