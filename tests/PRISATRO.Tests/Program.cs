@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Reflection;
+using System.Runtime.InteropServices;
 using NUnit;
 using NUnit.Framework.Api;
 using NUnit.Framework.Interfaces;
@@ -18,6 +19,9 @@ namespace PRISATRO.Tests
         // NUnit takes over Console.Out while the tests run: the results go to the real one.
         static readonly TextWriter Out = Console.Out;
 
+        [DllImport("libc")]
+        static extern void _exit(int status);
+
         [STAThread]
         static int Main()
         {
@@ -32,11 +36,12 @@ namespace PRISATRO.Tests
                 passed += result.PassCount;
                 failed += result.FailCount;
             }
-            // Components the tests left to the finalizer go while the display is still open.
-            GC.Collect();
-            GC.WaitForPendingFinalizers();
             Console.WriteLine(passed + " passed, " + failed + " failed");
-            return failed == 0 ? 0 : 1;
+            Console.Out.Flush();
+            // Mono closes its display connection before it finalizes the tray icons still known to
+            // it, which then crash the process: end it here, with the run's own answer.
+            _exit(failed == 0 ? 0 : 1);
+            return 1;
         }
 
         class Listener : ITestListener

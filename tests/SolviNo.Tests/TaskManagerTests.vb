@@ -134,10 +134,11 @@ Public Class TaskManagerTests
     <Test()>
     Public Sub OnlyTheFirstCopyOfTheProgramRuns()
         Assert.IsTrue(ProcessChecker.IsOnlyProcess("PRISATRO Desktop Widget"))
-        Dim copy As String = Path.Combine(Path.GetTempPath(), Process.GetCurrentProcess().ProcessName)
-        File.Copy("/bin/sleep", copy, True)
-        Dim other As Process = Process.Start(copy, "30")
-        Thread.Sleep(300) ' until it runs under its name
+        ' A second copy under Mono: any program that waits, under this program's name.
+        Dim copy As String = Path.Combine(Path.GetTempPath(), Process.GetCurrentProcess().ProcessName & ".exe")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StandInServer.exe"), copy, True)
+        Dim other As Process = Process.Start("mono", """" & copy & """ --port 8698")
+        Thread.Sleep(300) ' until it runs
         Try
             Assert.IsFalse(ProcessChecker.IsOnlyProcess("PRISATRO Desktop Widget"))
         Finally
