@@ -24,16 +24,6 @@ namespace PRISATRO.Tests
             }
         }
 
-        public static void Pump(int milliseconds = 200)
-        {
-            DateTime end = DateTime.Now.AddMilliseconds(milliseconds);
-            while (DateTime.Now < end)
-            {
-                Application.DoEvents();
-                Thread.Sleep(10);
-            }
-        }
-
         public static T Field<T>(object owner, string name)
         {
             Type type = owner.GetType();
