@@ -81,9 +81,8 @@ namespace Mono.WebKit
         void Loaded(string uri, string html)
         {
             document.Url = uri;
-            document.Html = html;
             Log("NAVIGATED " + uri);
-            DocumentChanged();
+            document.SetHtml(html);
             LoadCommited?.Invoke(this, new LoadCommitedEventArgs(uri));
             LoadFinished?.Invoke(this, new LoadFinishedEventArgs(uri));
         }
@@ -155,7 +154,7 @@ namespace Mono.WebKit
         public void FocusIn(FocusOption focus) { }
         public void FocusOut() { }
         public void Shutdown() { }
-        public void Render(string html) { document.Html = html; DocumentChanged(); }
+        public void Render(string html) { document.SetHtml(html); }
         public void Render(byte[] data) { Render(System.Text.Encoding.UTF8.GetString(data)); }
         public void Render(string html, string uri, string contentType) { Render(html); }
         public void ExecuteScript(string script) { }
