@@ -53,18 +53,20 @@ Public Class frmTaskManager
 #Region "       Members the other forms call"
 
     ''' <summary>
-    ''' The task list of the window on screen.
+    ''' The task list of the window on screen; Nothing while none is.
     ''' </summary>
     Public Shared ReadOnly Property DataGridView1() As DataGridView
         Get
-            Return openWindow.grdTasks
+            Return openWindow?.grdTasks
         End Get
     End Property
 
     ''' <summary>
-    ''' Fills the grid from a Recordset of DueDate, Subject, Category, Status, Reminder and TaskId.
+    ''' Fills the grid from a Recordset of DueDate, Subject, Category, Status, Reminder and TaskId;
+    ''' does nothing without a grid.
     ''' </summary>
     Public Shared Sub PopulateFlexGrid(ByVal grid As DataGridView, ByVal rs As Recordset)
+        If grid Is Nothing Then Return
         If grid.Columns.Count = 0 Then
             grid.Columns.Add("DueDate", "Due Date")
             grid.Columns.Add("Subject", "Subject")

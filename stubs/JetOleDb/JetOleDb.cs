@@ -40,9 +40,9 @@ namespace JetOleDb
 
 namespace ADODB
 {
-    public enum CursorTypeEnum { adOpenUnspecified = -1, adOpenForwardOnly = 0, adOpenKeyset = 1, adOpenDynamic = 2, adOpenStatic = 3 }
+    public enum CursorTypeEnum { adOpenDynamic = 2 }
 
-    public enum LockTypeEnum { adLockUnspecified = -1, adLockReadOnly = 1, adLockPessimistic = 2, adLockOptimistic = 3, adLockBatchOptimistic = 4 }
+    public enum LockTypeEnum { adLockOptimistic = 3 }
 
     public class Connection
     {
@@ -52,11 +52,6 @@ namespace ADODB
         {
             Sqlite = JetOleDb.Jet.Connect(ConnectionString);
             Sqlite.Open();
-        }
-
-        public void Close()
-        {
-            Sqlite.Close();
         }
     }
 
@@ -200,11 +195,6 @@ public static class OleDb
         public void Open()
         {
             Sqlite.Open();
-        }
-
-        public void Close()
-        {
-            Sqlite.Close();
         }
 
         public void Dispose()

@@ -117,9 +117,11 @@ Public Class TaskManagerTests
     Public Sub SnoozeStoresAReminderTheChosenTimeLater()
         Dim reminder As frmReminder = DueReminder("Daily", #12/1/2026 9:00:00 AM#)
         reminder.cmbSnooze.SelectedItem = "15 minutes"
+        frm.Close() ' the Task Manager closes before the reminder does
         Click(reminder.PictureBox1)
         Assert.IsTrue(reminder.IsDisposed)
         Assert.AreEqual({#12/1/2026 9:15:00 AM#, #12/2/2026 9:00:00 AM#}, Reminders())
+        Assert.AreEqual(0, answers.Messages.Count)
     End Sub
 
     <Test()>
