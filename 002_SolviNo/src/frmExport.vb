@@ -52,9 +52,9 @@ Public Class frmExport
                     For sCount As Integer = 0 To ds1.Tables(0).Rows.Count - 1
                         dFromDate = Date.Parse(ds1.Tables(0).Rows(sCount)("DueDate").ToString)
                         dStartDate = Date.Parse(ds1.Tables(0).Rows(sCount)("StartDate").ToString)
-                        ' Null notes become empty text, and commas in notes become spaces so notes
-                        ' never add extra columns.
-                        sFile = sFile & dFromDate.ToString("dd-MMM-yyyy") & "," & ds1.Tables(0).Rows(sCount)("Subject").ToString() & "," & dStartDate.ToString("dd-MMM-yyyy") & "," & ds1.Tables(0).Rows(sCount)("Category").ToString() & "," & ds1.Tables(0).Rows(sCount)("Status").ToString() & "," & Replace(IIf(IsDBNull(ds1.Tables(0).Rows(sCount)("Notes")), "", ds1.Tables(0).Rows(sCount)("Notes")), ",", " ") & Chr(13) & Chr(10)
+                        ' Null notes become empty text, and commas in the subject, category and notes
+                        ' become spaces so they never add extra columns.
+                        sFile = sFile & dFromDate.ToString("dd-MMM-yyyy") & "," & Replace(ds1.Tables(0).Rows(sCount)("Subject").ToString(), ",", " ") & "," & dStartDate.ToString("dd-MMM-yyyy") & "," & Replace(ds1.Tables(0).Rows(sCount)("Category").ToString(), ",", " ") & "," & ds1.Tables(0).Rows(sCount)("Status").ToString() & "," & Replace(IIf(IsDBNull(ds1.Tables(0).Rows(sCount)("Notes")), "", ds1.Tables(0).Rows(sCount)("Notes")), ",", " ") & Chr(13) & Chr(10)
                     Next
 
 
@@ -79,6 +79,7 @@ Public Class frmExport
                 conDB.Dispose()
                 conDB = Nothing
             End If
+            SaveFile.Dispose()
         End Try
     End Sub
     Private rctCloseImage As Rectangle = New Rectangle(309, 10, 10, 10)

@@ -32,6 +32,7 @@ Public Class frmReminder
             MessageBox.Show(ex.Message)
         Finally
             rs = Nothing
+            conn.Close()
         End Try
         Return
     End Sub
@@ -62,9 +63,9 @@ Public Class frmReminder
                 lblStartDate.Text = Format(rs.Fields("StartDate").Value, "dd-MMM-yyyy")
                 lblCategory.Text = rs.Fields("Category").Value
                 lblStatus.Text = rs.Fields("Status").Value
-                ' Notes are copied only when not empty, so an empty value leaves lblNotes as it
-                ' was.
-                If rs.Fields("notes").Value <> "" Then
+                ' Notes are copied only when not empty, so an empty or null value leaves lblNotes
+                ' as it was.
+                If rs.Fields("notes").Value.ToString() <> "" Then
                     lblNotes.Text = rs.Fields("notes").Value
                 End If
             End If

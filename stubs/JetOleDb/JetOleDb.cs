@@ -53,6 +53,11 @@ namespace ADODB
             Sqlite = JetOleDb.Jet.Connect(ConnectionString);
             Sqlite.Open();
         }
+
+        public void Close()
+        {
+            Sqlite.Close();
+        }
     }
 
     /// <summary>

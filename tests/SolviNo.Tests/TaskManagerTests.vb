@@ -90,8 +90,9 @@ Public Class TaskManagerTests
     End Sub
 
     ''' <summary>Makes the task's reminder due and lets the window's timer find it.</summary>
-    Private Function DueReminder(ByVal reminderType As String, ByVal dueAt As DateTime) As frmReminder
+    Private Function DueReminder(ByVal reminderType As String, ByVal dueAt As DateTime, Optional ByVal notes As Object = "") As frmReminder
         Dim taskId As Integer = AddTask("Call the bank", #12/24/2026#, reminderType)
+        Execute("UPDATE TaskMaster SET Notes = ? WHERE TaskId = ?", notes, taskId)
         Execute("INSERT INTO ReminderMaster (TaskId, ReminderType, ReminderDateTime) VALUES (?, ?, ?)", taskId, reminderType, dueAt)
         frm.GetType().GetMethod("tmrReminder_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {frm, EventArgs.Empty})
         Return OpenForms(Of frmReminder)().Single()
@@ -111,6 +112,14 @@ Public Class TaskManagerTests
         Assert.AreEqual("24-Dec-2026", reminder.lblDueDate.Text)
         Assert.AreEqual("Work", reminder.lblCategory.Text)
         Assert.AreEqual({Date.Parse(nextRepeat)}, Reminders())
+    End Sub
+
+    <Test()>
+    Public Sub ATaskWithNoNotesStillGetsItsSnoozeListAndNextRepeat()
+        Dim reminder As frmReminder = DueReminder("Daily", #12/1/2026 9:00:00 AM#, DBNull.Value)
+        Assert.AreEqual("5 minutes", reminder.cmbSnooze.Text)
+        Assert.AreEqual({#12/2/2026 9:00:00 AM#}, Reminders())
+        Assert.AreEqual(0, answers.Messages.Count)
     End Sub
 
     <Test()>
