@@ -28,7 +28,7 @@ namespace FBNewsFeed
             // Split on newlines so we have an array of lines
             string[] lines = Regex.Split(FileContents, "\r\n");
             string l = null;
-            // On a throw, records added so far stay and later lines are skipped.
+            // On a throw, records added so far stay, later lines are skipped and false is returned.
             try
             {
                 foreach (string str in lines)
@@ -48,14 +48,13 @@ namespace FBNewsFeed
                         }
                     }
                 }
-
+                load = true;
             }
             catch (Exception ex)
             {
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK);
             }
-            // True even when parsing stopped early.
-            load = true;
+            // False when parsing stopped early.
             return load;
         }
 
@@ -69,8 +68,8 @@ namespace FBNewsFeed
 
         public string LoadTextFile()
         {
-            StreamReader rawfile = new StreamReader(FilePath);
-            return rawfile.ReadToEnd().ToString();
+            using (StreamReader rawfile = new StreamReader(FilePath))
+                return rawfile.ReadToEnd().ToString();
         }
 
 

@@ -101,11 +101,17 @@ namespace FBNewsFeed
                     StreamReader objReader = new StreamReader(objStream);
                     // An empty body skips rendering and leaves the current document, but the
                     // success state below is still shown.
-                    if (!objReader.EndOfStream)
-                        ParseJson_NewFeed(objReader.ReadToEnd().ToString());
-                    objResponse.Close();
-                    objStream.Close();
-                    objReader.Close();
+                    try
+                    {
+                        if (!objReader.EndOfStream)
+                            ParseJson_NewFeed(objReader.ReadToEnd().ToString());
+                    }
+                    finally
+                    {
+                        objResponse.Close();
+                        objStream.Close();
+                        objReader.Close();
+                    }
                     // Revealed only after DocumentText has been assigned inside ParseJson_NewFeed.
                     wbNewsFeed.Visible = true;
                     UseWaitCursor = false;
@@ -197,6 +203,7 @@ namespace FBNewsFeed
                 {
                     MessageBox.Show("No feed has been found", "Facebook Feed", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                     form_close();
+                    return;
                 }
                 else
                 {
@@ -230,9 +237,8 @@ namespace FBNewsFeed
                         {
                             string message = string.Empty;
                             message = WebUtility.HtmlEncode(msg["message"].ToString().Replace("\"", ""));
-                            // @"\n" is the two characters backslash and n, not a line break; only
-                            // that literal sequence in the encoded text becomes <br/>.
-                            message = message.Replace(@"\n", "<br/>");
+                            // Each line break in the message becomes <br/>.
+                            message = message.Replace("\n", "<br/>");
                             sbHtmlCode.Append("<table width='100%' border='0' cellspacing='0' cellpadding='0' style='margin-bottom:4px;'>");
                             sbHtmlCode.Append("<tr>");
                             sbHtmlCode.Append("<td align='left' valign='top' style='background:url(" + strExeLocation + @"\Images\cell-bg.jpg) repeat-x #e5e5e5'>");
