@@ -94,28 +94,34 @@ namespace prjPRISATROPushMessage
                     strPushMessageDesc = "";
                     strPushMessageTitle = "";
 
-                    while (reader.Read())
+                    try
                     {
-                        if (reader.IsStartElement())
+                        while (reader.Read())
                         {
-                            strXMLTag = reader.Name;
-                            switch (strXMLTag)
+                            if (reader.IsStartElement())
                             {
-                                case "Description":
-                                    // Steps onto the element's text node. If the element is empty
-                                    // or starts with a child element, the value is empty. A
-                                    // repeated tag keeps the last value.
-                                    reader.Read();
-                                    strPushMessageDesc = reader.Value;
-                                    break;
-                                case "Title":
-                                    reader.Read();
-                                    strPushMessageTitle = reader.Value;
-                                    break;                                
+                                strXMLTag = reader.Name;
+                                switch (strXMLTag)
+                                {
+                                    case "Description":
+                                        // Steps onto the element's text node. If the element is
+                                        // empty or starts with a child element, the value is
+                                        // empty. A repeated tag keeps the last value.
+                                        reader.Read();
+                                        strPushMessageDesc = reader.Value;
+                                        break;
+                                    case "Title":
+                                        reader.Read();
+                                        strPushMessageTitle = reader.Value;
+                                        break;                                
+                                }
                             }
                         }
                     }
-                    reader.Close();
+                    finally
+                    {
+                        reader.Close();
+                    }
                     // Image paths depend on the working directory, not on the executable's folder.
                     string strURL = System.Environment.CurrentDirectory + "\\images\\PushMessageBG.png";
                     string strImage = System.Environment.CurrentDirectory + "\\images\\arrow.gif";                 

@@ -188,26 +188,32 @@ namespace prjWidgetManager
                     // Only the first Title is read. The search for LastUpdatedOn then continues
                     // from that point, so LastUpdatedOn counts only if it comes after Title in the
                     // document.
-                    while (txtReader.Read())
+                    try
                     {
-                        if (txtReader.Name == "Title")
+                        while (txtReader.Read())
                         {
-                            txtReader.Read();
-                            pStrPushContent = txtReader.Value;
-                            break;
+                            if (txtReader.Name == "Title")
+                            {
+                                txtReader.Read();
+                                pStrPushContent = txtReader.Value;
+                                break;
+                            }
                         }
-                    }
 
-                    while (txtReader.Read())
-                    {
-                        if (txtReader.Name == "LastUpdatedOn")
+                        while (txtReader.Read())
                         {
-                            txtReader.Read();
-                            pStrPushLastUpdatedOn = txtReader.Value;
-                            break;
+                            if (txtReader.Name == "LastUpdatedOn")
+                            {
+                                txtReader.Read();
+                                pStrPushLastUpdatedOn = txtReader.Value;
+                                break;
+                            }
                         }
                     }
-                    txtReader.Close();
+                    finally
+                    {
+                        txtReader.Close();
+                    }
 
                     // When the Title is empty, nothing is shown and the last-checked time keeps
                     // its old value.

@@ -100,6 +100,7 @@ namespace RecentFileList
                     {
                         Icon myIcon = FileIconLoader.GetFileIcon(MyString, false);
                         Image myImage = myIcon.ToBitmap();
+                        myIcon.Dispose();
                         Img_Column.Image = myImage;
                     }
                     else
