@@ -69,7 +69,7 @@ namespace FBNewsFeed
         public string LoadTextFile()
         {
             using (StreamReader rawfile = new StreamReader(FilePath))
-                return rawfile.ReadToEnd().ToString();
+                return rawfile.ReadToEnd();
         }
 
 

@@ -63,7 +63,7 @@ namespace FBNewsFeed
             this.Text = "Facebook Newsfeed";
             this.TopMost = true;
             this.UseWaitCursor = true;
-            this.Load += new System.EventHandler(this.frmFbInterface_Load);
+            this.Load += new System.EventHandler(this.frmFbLogin_Load);
             this.MouseUp += new System.Windows.Forms.MouseEventHandler(this.frmFbLogin_MouseUp);
             this.MouseDown += new System.Windows.Forms.MouseEventHandler(this.frmFbLogin_MouseDown);
             this.MouseMove += new System.Windows.Forms.MouseEventHandler(this.frmFbLogin_MouseMove);

@@ -23,13 +23,13 @@ namespace FBNewsFeed
             InitializeComponent();
         }
 
-        private void frmFbInterface_Load(object sender, EventArgs e)
+        private void frmFbLogin_Load(object sender, EventArgs e)
         {
-            Configuration cs = new Configuration();
+            Configuration config = new Configuration();
             try
             {
-                cs.LoadINI();
-                string uri = Properties.Settings.Default.FacebookURI + "/dialog/oauth?client_id=" + cs.Records["APIKey"].ToString() + "&redirect_uri=" + Properties.Settings.Default.FacebookURI + "/connect/login_success.html&scope=offline_access,email,read_stream&response_type=token&display=popup";
+                config.LoadINI();
+                string uri = Properties.Settings.Default.FacebookURI + "/dialog/oauth?client_id=" + config.Records["APIKey"] + "&redirect_uri=" + Properties.Settings.Default.FacebookURI + "/connect/login_success.html&scope=offline_access,email,read_stream&response_type=token&display=popup";
                 // This request blocks the UI thread during Load; CheckURL already shows the error
                 // before the form closes.
                 if(CheckURL(uri))
@@ -47,7 +47,7 @@ namespace FBNewsFeed
             }
             finally
             {
-                cs = null;
+                config = null;
             }
         }
 
@@ -136,11 +136,11 @@ namespace FBNewsFeed
        {
            try
            {
-               WebRequest fwebreqRequest = WebRequest.Create(pStrURL);
+               WebRequest webRequest = WebRequest.Create(pStrURL);
                // Any status that throws counts as unreachable; closing the response frees the
                // connection.
-               WebResponse fwebresResponse = fwebreqRequest.GetResponse();
-               fwebresResponse.Close();
+               WebResponse webResponse = webRequest.GetResponse();
+               webResponse.Close();
                return true;
            }
            catch (Exception ex)

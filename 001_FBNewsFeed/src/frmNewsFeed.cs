@@ -89,13 +89,13 @@ namespace FBNewsFeed
             {
                 // The token text is appended straight after '?', so it must already be the
                 // complete query part of the URL.
-                string url = Properties.Settings.Default.GraphURI + "/me/home?" + Configuration.accToken.ToString();
+                string url = Properties.Settings.Default.GraphURI + "/me/home?" + Configuration.accToken;
                 // CheckURL shows its own error message before returning false, so closing here
                 // needs no further message.
                 if (CheckURL(url))
                 {
                     Uri uri = new Uri(url);
-                    HttpWebRequest webRequest = (HttpWebRequest)WebRequest.Create(uri);
+                    WebRequest webRequest = WebRequest.Create(uri);
                     WebResponse objResponse = webRequest.GetResponse();
                     Stream objStream = objResponse.GetResponseStream();
                     StreamReader objReader = new StreamReader(objStream);
@@ -104,7 +104,7 @@ namespace FBNewsFeed
                     try
                     {
                         if (!objReader.EndOfStream)
-                            ParseJson_NewFeed(objReader.ReadToEnd().ToString());
+                            ParseJson_NewFeed(objReader.ReadToEnd());
                     }
                     finally
                     {
@@ -235,8 +235,7 @@ namespace FBNewsFeed
                         likeComments = "<p>Comments (" + comments + ")&nbsp;&nbsp;Likes (" + likes + ")</p>";
                         if (type == "status")
                         {
-                            string message = string.Empty;
-                            message = WebUtility.HtmlEncode(msg["message"].ToString().Replace("\"", ""));
+                            string message = WebUtility.HtmlEncode(msg["message"].ToString().Replace("\"", ""));
                             // Each line break in the message becomes <br/>.
                             message = message.Replace("\n", "<br/>");
                             sbHtmlCode.Append("<table width='100%' border='0' cellspacing='0' cellpadding='0' style='margin-bottom:4px;'>");
@@ -245,18 +244,18 @@ namespace FBNewsFeed
                             sbHtmlCode.Append("<div class='div_row'>");
                             // The sender id is HTML-encoded, not URL-encoded, before going into
                             // the picture URL.
-                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
+                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken + "' width='50' height='50' /></div>");
                             sbHtmlCode.Append("<div  class='text-div'>");
                             // With recipients, one name line per recipient ("Author > Recipient")
                             // is written before the message, which appears once. A "to" without
                             // "data" throws.
                             if (msg["to"] != null)
                             {
-                                string cpeopleMessage = string.Empty;
+                                string recipient = string.Empty;
                                 foreach (var c in msg["to"]["data"].Children())
                                 {
-                                    cpeopleMessage = WebUtility.HtmlEncode(c["name"].ToString().Replace("\"", ""));
-                                    sbHtmlCode.Append("<p class='name'>" + createdBy + " > " + cpeopleMessage + "</p>");
+                                    recipient = WebUtility.HtmlEncode(c["name"].ToString().Replace("\"", ""));
+                                    sbHtmlCode.Append("<p class='name'>" + createdBy + " > " + recipient + "</p>");
                                 }
                             }
                             else
@@ -289,7 +288,7 @@ namespace FBNewsFeed
                             sbHtmlCode.Append("<tr>");
                             sbHtmlCode.Append("<td align='left' valign='top' style='background:url(" + strExeLocation + @"\Images\cell-bg.jpg) repeat-x #e5e5e5'>");
                             sbHtmlCode.Append("<div class='div_row'>");
-                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
+                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken + "' width='50' height='50' /></div>");
                             sbHtmlCode.Append("<div  class='text-div'>");
                             sbHtmlCode.Append("<p class='name'>" + createdBy + "</p>");
                             if (msg["story"] != null)
@@ -336,7 +335,7 @@ namespace FBNewsFeed
                             sbHtmlCode.Append("<tr>");
                             sbHtmlCode.Append("<td align='left' valign='top' style='background:url(" + strExeLocation + @"\Images\cell-bg.jpg) repeat-x #e5e5e5'>");
                             sbHtmlCode.Append("<div class='div_row'>");
-                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
+                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken + "' width='50' height='50' /></div>");
                             sbHtmlCode.Append("<div  class='text-div'>");
                             sbHtmlCode.Append("<p class='name'>" + createdBy + "</p>");
                             if (msg["story"] != null)
@@ -395,7 +394,7 @@ namespace FBNewsFeed
                             sbHtmlCode.Append("<tr>");
                             sbHtmlCode.Append("<td align='left' valign='top' style='background:url(" + strExeLocation + @"\Images\cell-bg.jpg) repeat-x #e5e5e5'>");
                             sbHtmlCode.Append("<div class='div_row'>");
-                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken.ToString() + "' width='50' height='50' /></div>");
+                            sbHtmlCode.Append("<div style='width:50px; float:left'><img src='" + Properties.Settings.Default.GraphURI + "/" + fbUserID + "/picture?" + Configuration.accToken + "' width='50' height='50' /></div>");
                             sbHtmlCode.Append("<div  class='text-div'>");
                             sbHtmlCode.Append("<p class='name'>" + createdBy + "</p>");
                             if (msg["story"] != null)
