@@ -84,9 +84,7 @@ namespace prjPRISATROPushMessage
             {
                 string url = PushMessageConfig.Default.PushMessageURI;
                 // This request only probes the address; the reader below downloads the page again.
-                bool blnURLExists = CheckURL(url);
-
-                if (blnURLExists)
+                if (CheckURL(url))
                 {
                     XmlTextReader reader = new XmlTextReader(url);
                     // No external DTDs or entities are fetched while reading.
@@ -154,7 +152,7 @@ namespace prjPRISATROPushMessage
         {
             try
             {
-                WebRequest webRequest = System.Net.WebRequest.Create(pStrURL);
+                WebRequest webRequest = WebRequest.Create(pStrURL);
                 WebResponse webResponse;
                 webResponse = webRequest.GetResponse();
                 webResponse.Close();

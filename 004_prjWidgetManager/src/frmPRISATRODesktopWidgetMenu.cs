@@ -40,9 +40,9 @@ namespace prjWidgetManager
             // Dock the menu in the bottom-right corner of the working area, which leaves out the
             // taskbar. For example, a 1920x1040 working area and a 175x201 borderless form give a
             // Location of (1745, 839).
-            Int32 intScrWidth = Screen.PrimaryScreen.WorkingArea.Width - Width;
-            Int32 intScrHeight = Screen.PrimaryScreen.WorkingArea.Height - Height;
-            Location = new System.Drawing.Point(intScrWidth, intScrHeight);
+            Int32 intLeft = Screen.PrimaryScreen.WorkingArea.Width - Width;
+            Int32 intTop = Screen.PrimaryScreen.WorkingArea.Height - Height;
+            Location = new System.Drawing.Point(intLeft, intTop);
 
             try
             {
@@ -55,7 +55,7 @@ namespace prjWidgetManager
                 frmWeatherReport = new frmWeatherReport();
                 frmWeatherReport.Disposed += new EventHandler(frmWeatherReport_Dispose);
                 frmTaskManager = new frmTaskManager();
-                frmTaskManager.Disposed += new EventHandler(frmCategory_Dispose);
+                frmTaskManager.Disposed += new EventHandler(frmTaskManager_Dispose);
                 frmFBFeed = new frmFbLogin();
                 frmFBFeed.Disposed += new EventHandler(frmFBFeed_Dispose);
                 nicoWidgetManager.BalloonTipClicked += new EventHandler(nicoWidgetManager_BalloonTipClicked);
@@ -153,10 +153,7 @@ namespace prjWidgetManager
             pIsRecentFileListDisposed = true;
         }
 
-        /// <summary>
-        /// This handler serves the task manager form.
-        /// </summary>
-        private void frmCategory_Dispose(object sender, EventArgs e)
+        private void frmTaskManager_Dispose(object sender, EventArgs e)
         {
             pIsTaskManagerDisposed = true;
         }
@@ -174,9 +171,7 @@ namespace prjWidgetManager
             try
             {
                 string pStrPushMessageURI = PushMessageConfig.Default.PushMessageURI;
-                bool blnIsCheckURL = CheckURL(pStrPushMessageURI);
-
-                if (blnIsCheckURL == true)
+                if (CheckURL(pStrPushMessageURI))
                 {
                     // Setting XmlResolver to null stops the reader from fetching external DTDs or
                     // entities named in the feed.
@@ -237,8 +232,7 @@ namespace prjWidgetManager
                             // with the previous feed date. For example, with a poll at 10:00 and a
                             // feed updated at 11:00, the 12:00 poll shows the balloon and the
                             // 14:00 poll does not.
-                            int intCompareResult = dtpPushURIUpdatedOn.CompareTo(dtpSettingsUpdatedOn);
-                            if (intCompareResult > 0)
+                            if (dtpPushURIUpdatedOn.CompareTo(dtpSettingsUpdatedOn) > 0)
                             {
                                 //Latest Push message.
                                 nicoWidgetManager.ShowBalloonTip(1000, "Latest at PRISATRO", pStrPushContent, ToolTipIcon.Info);
@@ -261,16 +255,16 @@ namespace prjWidgetManager
         {
             try
             {
-                WebResponse webResGetResponse;
+                WebResponse webResponse;
                 // The feed is requested once here to probe it, and again by the XML reader. Any
                 // exception here counts as unreachable.
-                WebRequest wrGETURL = WebRequest.Create(pStrURL);
-                webResGetResponse = wrGETURL.GetResponse();
-                webResGetResponse.Close();
+                WebRequest webRequest = WebRequest.Create(pStrURL);
+                webResponse = webRequest.GetResponse();
+                webResponse.Close();
                 // Redirects are followed, so ResponseUri is the final address. Landing on the
                 // intranet not-found page counts as unreachable. Both sides are lower-cased so
                 // that letter case does not matter.
-                if (webResGetResponse.ResponseUri.ToString().ToLower() == "http://intranet.example/PageNotFound.aspx?aspxerrorpath=/PushMesaage.aspx".ToLower())
+                if (webResponse.ResponseUri.ToString().ToLower() == "http://intranet.example/PageNotFound.aspx?aspxerrorpath=/PushMesaage.aspx".ToLower())
                 {
                     return false;
                 }
@@ -472,7 +466,7 @@ namespace prjWidgetManager
                 if (pIsTaskManagerDisposed == true)
                 {
                     frmTaskManager = new frmTaskManager();
-                    frmTaskManager.Disposed += new EventHandler(frmCategory_Dispose);
+                    frmTaskManager.Disposed += new EventHandler(frmTaskManager_Dispose);
                     pIsTaskManagerDisposed = false;
                 }
 
