@@ -33,7 +33,7 @@ namespace RecentFileList
                 Img_Column.Name = "img";                
                 dgRecentList.Columns.Add(Img_Column);
 
-                string[] Exclude_Extensions = new string[10];
+                string[] Display_Names = new string[10];
                 DirectoryInfo DInfo = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.Recent));
 
                 FileInfo[] FInfo = DInfo.GetFiles();
@@ -46,17 +46,16 @@ namespace RecentFileList
                 {
                     for (int i = 0; i < FInfo.Length; i++)
                     {
-                        string strName = FInfo[i].Name.ToString();
+                        string strName = FInfo[i].Name;
                         // Drops the last four characters, so "notes.txt.lnk" becomes "notes.txt";
                         // this stripped name is both the shown name and the key for the icon
                         // lookup.
-                        string temp = strName.Substring(0, strName.Length - 4);
+                        string strDisplayName = strName.Substring(0, strName.Length - 4);
                         // Keeps only entries whose stripped name still has a dot, so names without
                         // an extension and desktop.ini are skipped.
-                        if (strName != "desktop.ini" && temp.IndexOf(".") != -1)
+                        if (strName != "desktop.ini" && strDisplayName.IndexOf(".") != -1)
                         {
                             string strPath = Path.GetDirectoryName(FInfo[i].Directory.ToString() + "\\" + strName);
-                            string strFile = Path.GetFileName(strName);
 
                             string Full_FilePath = string.Empty;
                             // Later matches are still scanned but never added, so at most ten rows
@@ -64,10 +63,10 @@ namespace RecentFileList
                             if (idx < 10)
                             {
                                 Full_FilePath = strPath + "\\" + strName;
-                                Create_RecentFileList(temp, Full_FilePath);
+                                Create_RecentFileList(strDisplayName, Full_FilePath);
                                 // Slot idx matches table row idx; the icon loop below reads this
                                 // array by grid row, so its size must match the cap of ten.
-                                Exclude_Extensions.SetValue(temp, idx);
+                                Display_Names.SetValue(strDisplayName, idx);
                                 idx = idx + 1;
                             }
                         }
@@ -95,10 +94,10 @@ namespace RecentFileList
                 // placeholder.
                 for (int j = 0; j < dgRecentList.RowCount; j++)
                 {
-                    string MyString = Convert.ToString(Exclude_Extensions[j].ToString());
-                    if (MyString.IndexOf(".") != -1)
+                    string strDisplayName = Display_Names[j];
+                    if (strDisplayName.IndexOf(".") != -1)
                     {
-                        Icon myIcon = FileIconLoader.GetFileIcon(MyString, false);
+                        Icon myIcon = FileIconLoader.GetFileIcon(strDisplayName, false);
                         Image myImage = myIcon.ToBitmap();
                         myIcon.Dispose();
                         Img_Column.Image = myImage;
@@ -136,7 +135,7 @@ namespace RecentFileList
                 if (objValue is System.DBNull)
                     return;
 
-                sFilePath = (string)objValue.ToString();
+                sFilePath = objValue.ToString();
                 System.Diagnostics.Process.Start(sFilePath);
             }
             catch (Exception ex)
