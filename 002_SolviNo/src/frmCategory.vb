@@ -9,7 +9,6 @@ Public Class frmCategory
         frmTaskManager.populateCategory()
     End Sub
 
-    Dim conn As ADODB.Connection
     Dim strExeLocation As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
     Dim sConnString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strExeLocation & "\TaskDetails.mdb"
     ''' <summary>
@@ -94,7 +93,7 @@ Public Class frmCategory
                 objCmdSelect = New OleDb.OleDbCommand("SELECT CategoryId FROM CategoryMaster WHERE UCASE(Category)=?", conn)
                 ' OleDb binds "?" placeholders by position, so the parameter name is not matched
                 ' against anything.
-                objCmdSelect.Parameters.AddWithValue("@Category", txtCategory.Text.ToString.ToUpper.Trim)
+                objCmdSelect.Parameters.AddWithValue("@Category", txtCategory.Text.ToUpper.Trim)
                 objAdapter1 = New OleDb.OleDbDataAdapter()
                 objAdapter1.SelectCommand = objCmdSelect
                 ds = New DataSet
@@ -107,7 +106,7 @@ Public Class frmCategory
                     objCmdSelect = New OleDb.OleDbCommand(sSQLString, conn)
                     ' txtCategory allows at most 30 characters, so the stored name is trimmed text
                     ' of 30 characters or fewer.
-                    objCmdSelect.Parameters.AddWithValue("@Category", txtCategory.Text.ToString.Trim)
+                    objCmdSelect.Parameters.AddWithValue("@Category", txtCategory.Text.Trim)
                     Dim iRowCount As Integer
                     iRowCount = objCmdSelect.ExecuteNonQuery()
                     If iRowCount > 0 Then
@@ -158,10 +157,9 @@ Public Class frmCategory
                 'LOOP THROUGH ALL ITEMS OF LIST BOX
                 For Each item As ListItem In lstCategory.Items
                     'CHECK IS LIST BOX SELECTED ITEM IS LOOP ITEM OR NOT
-                    If item.Name.ToString = lstCategory.SelectedItem.ToString Then
+                    If item.Name = lstCategory.SelectedItem.ToString Then
                         'GIVE ID OF ITEM TO CATEGORY ID 
                         iCategoryId = item.ID
-                        Convert.ToInt32(iCategoryId.ToString())
                     End If
                 Next item
 
@@ -170,7 +168,7 @@ Public Class frmCategory
                 conn.Open()
                 'CHECK IS NEW CATEGORY ALREADY EXIST OR NOT
                 objCmdSelect = New OleDb.OleDbCommand("SELECT CategoryId FROM CategoryMaster WHERE UCASE(Category)=? AND CategoryId <> " & iCategoryId, conn)
-                objCmdSelect.Parameters.AddWithValue("@Category", txtCategory.Text.ToString.ToUpper.Trim)
+                objCmdSelect.Parameters.AddWithValue("@Category", txtCategory.Text.ToUpper.Trim)
                 objAdapter1 = New OleDb.OleDbDataAdapter()
                 objAdapter1.SelectCommand = objCmdSelect
                 ds = New DataSet
@@ -182,7 +180,7 @@ Public Class frmCategory
                     Dim sSQLString As String = String.Empty
                     sSQLString = "UPDATE CategoryMaster SET Category = ? WHERE CategoryId = " & iCategoryId
                     objCmdSelect = New OleDb.OleDbCommand(sSQLString, conn)
-                    objCmdSelect.Parameters.AddWithValue("@Category", txtCategory.Text.ToString.Trim)
+                    objCmdSelect.Parameters.AddWithValue("@Category", txtCategory.Text.Trim)
                     Dim iRowCount As Integer
                     iRowCount = objCmdSelect.ExecuteNonQuery()
                     If iRowCount > 0 Then
@@ -243,10 +241,9 @@ Public Class frmCategory
                 'LOOP THROUGH ALL ITEMS OF LIST BOX
                 For Each item As ListItem In lstCategory.Items
                     'CHECK IS LIST BOX SELECTED ITEM IS LOOP ITEM OR NOT
-                    If item.Name.ToString = lstCategory.SelectedItem.ToString Then
+                    If item.Name = lstCategory.SelectedItem.ToString Then
                         'GIVE ID OF ITEM TO CATEGORY ID 
                         iCategoryId = item.ID
-                        Convert.ToInt32(iCategoryId.ToString())
                     End If
                 Next item
 

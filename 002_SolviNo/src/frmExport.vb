@@ -5,7 +5,6 @@ Imports System.Data.OleDb
 ''' ordered by due date.
 ''' </summary>
 Public Class frmExport
-    Dim conn As ADODB.Connection
     Dim strExeLocation As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
     Dim sConnString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strExeLocation & "\TaskDetails.mdb"
 
@@ -44,17 +43,17 @@ Public Class frmExport
                     Dim ds1 As New DataSet
                     da1.Fill(ds1)
                     Dim sFile As String
-                    Dim dFromDate As Date
+                    Dim dDueDate As Date
                     Dim dStartDate As Date
                     ' The header column order must match the order of the fields appended for each
                     ' row below.
                     sFile = "Due Date,Subject,Start Date,Category,Status,Notes" & Chr(13) & Chr(10)
-                    For sCount As Integer = 0 To ds1.Tables(0).Rows.Count - 1
-                        dFromDate = Date.Parse(ds1.Tables(0).Rows(sCount)("DueDate").ToString)
-                        dStartDate = Date.Parse(ds1.Tables(0).Rows(sCount)("StartDate").ToString)
+                    For iCount As Integer = 0 To ds1.Tables(0).Rows.Count - 1
+                        dDueDate = Date.Parse(ds1.Tables(0).Rows(iCount)("DueDate").ToString)
+                        dStartDate = Date.Parse(ds1.Tables(0).Rows(iCount)("StartDate").ToString)
                         ' Null notes become empty text, and commas in the subject, category and notes
                         ' become spaces so they never add extra columns.
-                        sFile = sFile & dFromDate.ToString("dd-MMM-yyyy") & "," & Replace(ds1.Tables(0).Rows(sCount)("Subject").ToString(), ",", " ") & "," & dStartDate.ToString("dd-MMM-yyyy") & "," & Replace(ds1.Tables(0).Rows(sCount)("Category").ToString(), ",", " ") & "," & ds1.Tables(0).Rows(sCount)("Status").ToString() & "," & Replace(IIf(IsDBNull(ds1.Tables(0).Rows(sCount)("Notes")), "", ds1.Tables(0).Rows(sCount)("Notes")), ",", " ") & Chr(13) & Chr(10)
+                        sFile = sFile & dDueDate.ToString("dd-MMM-yyyy") & "," & Replace(ds1.Tables(0).Rows(iCount)("Subject").ToString(), ",", " ") & "," & dStartDate.ToString("dd-MMM-yyyy") & "," & Replace(ds1.Tables(0).Rows(iCount)("Category").ToString(), ",", " ") & "," & ds1.Tables(0).Rows(iCount)("Status").ToString() & "," & Replace(IIf(IsDBNull(ds1.Tables(0).Rows(iCount)("Notes")), "", ds1.Tables(0).Rows(iCount)("Notes")), ",", " ") & Chr(13) & Chr(10)
                     Next
 
 

@@ -31,11 +31,11 @@ Partial Class frmReminder
         Me.lblStatus = New System.Windows.Forms.Label
         Me.Label6 = New System.Windows.Forms.Label
         Me.cmbSnooze = New System.Windows.Forms.ComboBox
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox
-        Me.PictureBox2 = New System.Windows.Forms.PictureBox
+        Me.picSnooze = New System.Windows.Forms.PictureBox
+        Me.picDismiss = New System.Windows.Forms.PictureBox
         Me.lblNotes = New System.Windows.Forms.Label
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picSnooze, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picDismiss, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Label1
@@ -180,23 +180,23 @@ Partial Class frmReminder
         Me.cmbSnooze.Size = New System.Drawing.Size(163, 21)
         Me.cmbSnooze.TabIndex = 12
         '
-        'PictureBox1
+        'picSnooze
         '
-        Me.PictureBox1.Image = My.Resources.Resources.tm_reminder_snooze
-        Me.PictureBox1.Location = New System.Drawing.Point(189, 254)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(117, 30)
-        Me.PictureBox1.TabIndex = 13
-        Me.PictureBox1.TabStop = False
+        Me.picSnooze.Image = My.Resources.Resources.tm_reminder_snooze
+        Me.picSnooze.Location = New System.Drawing.Point(189, 254)
+        Me.picSnooze.Name = "picSnooze"
+        Me.picSnooze.Size = New System.Drawing.Size(117, 30)
+        Me.picSnooze.TabIndex = 13
+        Me.picSnooze.TabStop = False
         '
-        'PictureBox2
+        'picDismiss
         '
-        Me.PictureBox2.Image = My.Resources.Resources.tm_reminder_dismiss
-        Me.PictureBox2.Location = New System.Drawing.Point(303, 254)
-        Me.PictureBox2.Name = "PictureBox2"
-        Me.PictureBox2.Size = New System.Drawing.Size(117, 30)
-        Me.PictureBox2.TabIndex = 14
-        Me.PictureBox2.TabStop = False
+        Me.picDismiss.Image = My.Resources.Resources.tm_reminder_dismiss
+        Me.picDismiss.Location = New System.Drawing.Point(303, 254)
+        Me.picDismiss.Name = "picDismiss"
+        Me.picDismiss.Size = New System.Drawing.Size(117, 30)
+        Me.picDismiss.TabIndex = 14
+        Me.picDismiss.TabStop = False
         '
         'lblNotes
         '
@@ -218,8 +218,8 @@ Partial Class frmReminder
         Me.ClientSize = New System.Drawing.Size(424, 290)
         Me.Controls.Add(Me.lblNotes)
         Me.Controls.Add(Me.cmbSnooze)
-        Me.Controls.Add(Me.PictureBox1)
-        Me.Controls.Add(Me.PictureBox2)
+        Me.Controls.Add(Me.picSnooze)
+        Me.Controls.Add(Me.picDismiss)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.lblStatus)
         Me.Controls.Add(Me.Label5)
@@ -238,8 +238,8 @@ Partial Class frmReminder
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Reminder"
         Me.TopMost = True
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picSnooze, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picDismiss, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -256,7 +256,7 @@ Partial Class frmReminder
     Friend WithEvents lblStatus As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents cmbSnooze As System.Windows.Forms.ComboBox
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents picSnooze As System.Windows.Forms.PictureBox
+    Friend WithEvents picDismiss As System.Windows.Forms.PictureBox
     Friend WithEvents lblNotes As System.Windows.Forms.Label
 End Class

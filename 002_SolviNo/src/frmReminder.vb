@@ -34,7 +34,6 @@ Public Class frmReminder
             rs = Nothing
             conn.Close()
         End Try
-        Return
     End Sub
 
 #End Region
@@ -171,9 +170,7 @@ Public Class frmReminder
 
 #Region "       Button Methods          "
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-        ' SnoozeReminder        
-
+    Private Sub picSnooze_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picSnooze.Click
         If cmbSnooze.Text = "" Then
             cmbSnooze.Focus()
         Else
@@ -184,8 +181,7 @@ Public Class frmReminder
         End If
     End Sub
 
-    Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
-        ' DismissReminder
+    Private Sub picDismiss_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picDismiss.Click
         Dim rs As New Recordset
         Try
             Dim sSQL As String
@@ -208,10 +204,10 @@ Public Class frmReminder
 
 #Region "    Dialog Movement Methods "
     Private Sub frmReminder_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
-        Dim Cursor As New Point(e.X, e.Y)
+        Dim pt As New Point(e.X, e.Y)
 
         ' A press inside rctCloseImage closes the form instead of starting a drag.
-        If rctCloseImage.Contains(Cursor) Then
+        If rctCloseImage.Contains(pt) Then
             Me.Close()
         Else
             _MouseDown = True

@@ -127,7 +127,7 @@ Public Class TaskManagerTests
         Dim reminder As frmReminder = DueReminder("Daily", #12/1/2026 9:00:00 AM#)
         reminder.cmbSnooze.SelectedItem = "15 minutes"
         frm.Close() ' the Task Manager closes before the reminder does
-        Click(reminder.PictureBox1)
+        Click(reminder.picSnooze)
         Assert.IsTrue(reminder.IsDisposed)
         Assert.AreEqual({#12/1/2026 9:15:00 AM#, #12/2/2026 9:00:00 AM#}, Reminders())
         Assert.AreEqual(0, answers.Messages.Count)
@@ -136,7 +136,7 @@ Public Class TaskManagerTests
     <Test()>
     Public Sub DismissRemovesTheRemindersAndTurnsTheReminderOff()
         Dim reminder As frmReminder = DueReminder("Daily", #12/1/2026 9:00:00 AM#)
-        Click(reminder.PictureBox2)
+        Click(reminder.picDismiss)
         Assert.AreEqual(0, Reminders().Length)
         Assert.AreEqual("Off", frm.grdTasks.Rows(0).Cells("Reminder").Value, "closing it refreshes the task list")
         Assert.AreEqual(0, answers.Messages.Count)
